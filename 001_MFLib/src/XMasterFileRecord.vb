@@ -54,31 +54,6 @@ Class XMasterFileRecord
         getFileName = FPREFIX & fileNum & FSUFFIX
     End Function
 
-    ''' <summary>
-    ''' Stops at the first zero byte; any later bytes in the field are ignored. Then trims spaces.
-    ''' </summary>
-    Private Function readXString(ByRef buffer() As Byte, ByRef offset As Integer, _
-     ByRef length As Integer) As String
-        Dim i As Integer
-        Dim output As String
-        Dim end_of_string As Boolean
-
-        output = ""
-        end_of_string = False
-
-        For i = 0 To length - 1
-            If buffer(offset + i) = 0 Then
-                end_of_string = True
-            End If
-
-            If end_of_string = False Then
-                output += Chr(buffer(offset + i))
-            End If
-        Next
-
-        readXString = Trim(output)
-    End Function
-
     Private Function readChar(ByRef buffer() As Byte, ByRef offset As Integer) As String
         ' Returns the single byte at offset as a one-character string.
         readChar = Chr(buffer(offset))

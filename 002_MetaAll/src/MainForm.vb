@@ -43,15 +43,15 @@ Friend Class MainForm
 	Private Function LoadButtonImages()
         Dim dir As String = System.Windows.Forms.Application.StartupPath
 		Try
-            Me.BtnCreateSecurityPath.Image = Image.FromFile(dir & "\Images\folder_new.png")
-            Me.btnPathAdd.Image = Image.FromFile(dir & "\Images\folder_add.png")
-            Me.btnPathDel.Image = Image.FromFile(dir & "\Images\folder_delete.png")
-            Me.btnSecurityAdd.Image = Image.FromFile(dir & "\Images\Add-Security.png")
-            Me.btnSecurityDel.Image = Image.FromFile(dir & "\Images\del-Security.png")
-            Me.btnUpdateAll.Image = Image.FromFile(dir & "\Images\Update_All.png")
-            Me.btnUpdateSingle.Image = Image.FromFile(dir & "\Images\Update_1.png")
-            Me.btnXportAll.Image = Image.FromFile(dir & "\Images\Export.png")
-            Me.btnStop.Image = Image.FromFile(dir & "\Images\Stop.png")
+            Me.BtnCreateSecurityPath.Image = Image.FromFile(dir & "/Images/folder_new.png")
+            Me.btnPathAdd.Image = Image.FromFile(dir & "/Images/folder_add.png")
+            Me.btnPathDel.Image = Image.FromFile(dir & "/Images/folder_delete.png")
+            Me.btnSecurityAdd.Image = Image.FromFile(dir & "/Images/Add-Security.png")
+            Me.btnSecurityDel.Image = Image.FromFile(dir & "/Images/del-Security.png")
+            Me.btnUpdateAll.Image = Image.FromFile(dir & "/Images/Update_All.png")
+            Me.btnUpdateSingle.Image = Image.FromFile(dir & "/Images/Update_1.png")
+            Me.btnXportAll.Image = Image.FromFile(dir & "/Images/Export.png")
+            Me.btnStop.Image = Image.FromFile(dir & "/Images/Stop.png")
 		Catch eLoadButtonImages As Exception
 			Throw New Exception("Failed to find File ", eLoadButtonImages)
 		End Try
@@ -432,23 +432,6 @@ Friend Class MainForm
         End Try
     End Sub
 	
-	''' <summary>
-	''' Weekends are moved back to the Friday before: a Saturday goes back one day and a Sunday two.
-	''' Holidays are not considered.
-	''' </summary>
-	Private Function LastTradingDate() As Date
-        Dim timeSpan As TimeSpan
-        Dim LTD As Date = New Date(Now.Year, Now.Month, Now.Day)
-        If LTD.DayOfWeek = DayOfWeek.Sunday Then
-            timeSpan = New TimeSpan(2, 0, 0, 0)
-            LTD = LTD.Subtract(timeSpan)
-        ElseIf LTD.DayOfWeek = DayOfWeek.Saturday Then
-            timeSpan = New TimeSpan(1, 0, 0, 0)
-            LTD = LTD.Subtract(timeSpan)
-        End If
-        Return LTD
-    End Function
-
     Private Sub btnPathAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPathAdd.Click, AddPathStripmnu.Click, mnuFileAddPath.Click
         PathAdd()
     End Sub
