@@ -270,7 +270,7 @@ Friend Class MainForm
 		
 	End Function
 	
-	Private Sub btnUpdateSingle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnUpdateSingle.Click, UpdateSingleStripmnu.Click
+	Private Sub btnUpdateSingle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnUpdateSingle.Click, UpdateSingleStripmnu.Click, UpdateSingleToolStripMenuItem.Click
 		Dim node As TreeNode
 		If InStr(TreeView1.SelectedNode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main" Then
 			node = TreeView1.SelectedNode
@@ -334,18 +334,30 @@ Friend Class MainForm
 		UpdateAll()
 	End Sub
 	
+	Private Sub UpdatePathStripmnu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdatePathStripmnu.Click
+		UpdateAll(TreeView1.SelectedNode)
+	End Sub
 	
-	Private Sub UpdateAll()
+	''' <summary>
+	''' Updates every path, or only PathNode when it is given.
+	''' </summary>
+	Private Sub UpdateAll(Optional ByVal PathNode As TreeNode = Nothing)
 		'Updates All securities within Treeview.
 		Dim objsnode As TreeNode
 		Dim x As Integer = 0
         Dim y As Integer = 0
+        Dim LastPath As Integer
 		
 		TreeView1.Focus()
 		objsnode = TreeView1.Nodes(0)
+        LastPath = objsnode.Nodes.Count - 1
+        If Not PathNode Is Nothing Then
+            y = PathNode.Index
+            LastPath = y
+        End If
 		'set up timer and Progress Bar
         StartTime = Now()
-        For y = 0 To objsnode.Nodes.Count - 1
+        For y = y To LastPath
             'Enable Timer and Switch off Stop button
             Timer1.Enabled = True
             btnStop.Enabled = True
@@ -355,7 +367,7 @@ Friend Class MainForm
             ' Each portfolio update is run with 6 threads.
             PfG.Portfolio(GblPortfolioIndex).ThreadCount = 6
             PfG.Portfolio(GblPortfolioIndex).Use20Min() = DlgOptions.chkYahooDelayed.Checked
-            PfG.Portfolio(GblPortfolioIndex).Update(True)
+            PfG.Portfolio(GblPortfolioIndex).Update(If(InStr(objsnode.Nodes(y).Tag, "BSE EOD") > 1, DataProviders.Service.BSE, DataProviders.Service.Yahoo))
             'While the timer is enabled do nothing (except allow windows to work)
             While Timer1.Enabled
                 System.Windows.Forms.Application.DoEvents()
@@ -363,10 +375,8 @@ Friend Class MainForm
                 If UpdateProcessStop Then
                     PfG.Portfolio(GblPortfolioIndex).StopUpdate()
                     Timer1.Enabled = False
-                    ' Setting y to the last index ends the outer For after this pass. The stopped
-                    ' portfolio still gets its nodes coloured, and the remaining portfolios are
-                    ' skipped.
-                    y = objsnode.Nodes.Count - 1
+                    ' The stopped portfolio still gets its nodes coloured, and the Exit For
+                    ' below skips the remaining portfolios.
                 End If
             End While
             'Update Overall Progress Bar
@@ -386,6 +396,7 @@ Friend Class MainForm
                     objsnode.Nodes(y).Nodes(x).SelectedImageIndex = 1
                 End If
             Next
+            If UpdateProcessStop Then Exit For
         Next
         btnStop.Enabled = False
 		UpdateProcessStop = False
@@ -658,9 +669,9 @@ Friend Class MainForm
                 If InStr(colssubchild.Item(x).Tag, "Path") = 0 And Not colssubchild.Item(x).Tag = "Main" Then
                     ThisNode = colssubchild.Item(x)
                     ' Security(x) is looked up by position. This relies on the child nodes being
-                    ' in the same order as the portfolio's securities, and on y matching the
-                    ' portfolio index.
-                    metafile = PfG.Portfolio(y).Security(x)
+                    ' in the same order as the portfolio's securities; the portfolio index comes
+                    ' from the path node's tag.
+                    metafile = PfG.Portfolio(Convert.ToInt16(Split(colschild.Item(y).Tag, ",")(2))).Security(x)
                     metafile.LoadQuotes()
                     ThisSymbol = metafile.Symbol
                     If XportSingle(colschild.Item(y).Text, ThisSymbol, metafile) Then
