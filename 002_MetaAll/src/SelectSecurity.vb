@@ -113,6 +113,19 @@ Public Class SelectSecurity
 
     End Sub
 
+    Private Sub txtSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged
+        ' Searches the Name column (0) or the Symbol column (1), as the radio buttons choose.
+        Dim intColumn As Integer = IIf(rdbName.Checked, 0, 1)
+        For Each objRow As DataGridViewRow In dgvSymbolList.Rows
+            If UCase(CStr(objRow.Cells(intColumn).Value)).StartsWith(UCase(txtSearch.Text)) Then
+                dgvSymbolList.ClearSelection()
+                objRow.Selected = True
+                dgvSymbolList.FirstDisplayedScrollingRowIndex = objRow.Index
+                Exit For
+            End If
+        Next
+    End Sub
+
 #End Region
 
 
