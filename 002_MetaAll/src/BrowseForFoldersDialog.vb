@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.Design
-
 Public Class BrowseForFoldersDialog
 
     Private m_Description As String
@@ -33,10 +31,10 @@ Public Class BrowseForFoldersDialog
 
 
     ''' <summary>
-    ''' Inherits FolderNameEditor only to reach its protected nested FolderBrowser class.
+    ''' Shows the folder dialog of Windows Forms, which Mono has too; FolderNameEditor's nested
+    ''' FolderBrowser throws NotImplementedException there.
     ''' </summary>
     Private Class FolderBrowser
-        Inherits FolderNameEditor
 
         Private parent As BrowseForFoldersDialog
 
@@ -46,7 +44,7 @@ Public Class BrowseForFoldersDialog
 
         Public Overloads Function ShowDialog() As System.Windows.Forms.DialogResult
 
-            Dim fbd As New FolderNameEditor.FolderBrowser
+            Dim fbd As New FolderBrowserDialog
             fbd.Description = parent.m_Description
 
             ShowDialog = fbd.ShowDialog()
@@ -54,7 +52,7 @@ Public Class BrowseForFoldersDialog
             ' Path changes only on OK; on cancel it keeps its previous value, so callers must
             ' check the result before reading it.
             If ShowDialog = Windows.Forms.DialogResult.OK Then
-                parent.m_Path = fbd.DirectoryPath
+                parent.m_Path = fbd.SelectedPath
             End If
 
         End Function
