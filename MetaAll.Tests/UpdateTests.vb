@@ -22,6 +22,18 @@ Public Class UpdateTests
         Next
     End Function
 
+    ''' <summary>
+    ''' Waits, as UpdateAll's timer does, until the folder's update reports done, for 30 seconds
+    ''' at most.
+    ''' </summary>
+    Private Shared Sub WaitForUpdate(ByVal Group As Portfolio)
+        Dim Waited As Integer = 0
+        Do Until Group.UpdatePercentage = 1 Or Waited > 600
+            Thread.Sleep(50)
+            Waited += 1
+        Loop
+    End Sub
+
     <Fact>
     Public Sub UpdateSingleAddsTheDaysFromTheStartDateAndSavesThem()
         Dim Days As List(Of Date) = Service.WriteDays("YHOO1", 4)
@@ -90,11 +102,7 @@ Public Class UpdateTests
         Assert.Equal(1, New Portfolio(NewFolder(), False).UpdatePercentage)
 
         Group.Update(DataProviders.Service.Yahoo)
-        Dim Waited As Integer = 0
-        Do Until Group.UpdatePercentage = 1 Or Waited > 600
-            Thread.Sleep(50)
-            Waited += 1
-        Loop
+        WaitForUpdate(Group)
         Assert.Equal(1, Group.UpdatePercentage)
         Assert.Equal(15, Group.QuotesUpdated)
         Assert.Empty(Group.UpdatingSecurities)
@@ -106,7 +114,7 @@ Public Class UpdateTests
 
         ' Up to date now: each reports zero.
         Group.Update(DataProviders.Service.Yahoo)
-        Thread.Sleep(500)
+        WaitForUpdate(Group)
         Assert.Equal(1, Group.UpdatePercentage)
         Assert.Equal(0, Group.QuotesUpdated)
     End Sub
