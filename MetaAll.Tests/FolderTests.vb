@@ -99,29 +99,35 @@ Public Class FolderTests
     Public Sub PathsFileKeepsEachFolderWithItsSourceUntilRemoved()
         ' As WritePaths, TreeViewLoad and RemovePath use paths.txt and the portfolio group.
         Dim PathsFile As String = NewFolder() & "paths.txt"
-        Dim First As String = NewFolder()
         Dim Second As String = NewFolder()
+        ' A folder inside Second whose path also ends with Second's: each name matches only its
+        ' own entry.
+        Dim First As String = Second & Second.Substring(1)
+        Directory.CreateDirectory(First)
+        Dim Third As String = NewFolder()
         Dim Group As New PortfolioGroup
         Dim Paths As New NormalCSV(PathsFile)
         Paths.Write(First, "Yahoo EOD=True")
         Paths.Write(Second, "BSE EOD=False")
+        Paths.Write(Third, "Yahoo EOD=False")
         Paths.Save()
         Group.add(New Portfolio(First, False))
         Group.add(New Portfolio(Second, False))
+        Group.add(New Portfolio(Third, False))
 
         Dim Entries() As String = New NormalCSV(PathsFile).ReadAll()
         Assert.Equal({First, "Yahoo EOD", "True"}, Split(Entries(0), "="))
         Assert.Equal({Second, "BSE EOD", "False"}, Split(Entries(1), "="))
+        Assert.Equal("BSE EOD=False", New NormalCSV(PathsFile).Read(Second))
 
         Paths = New NormalCSV(PathsFile)
-        Paths.Delete(Group.Portfolio(0).Path)
+        Paths.Delete(Group.Portfolio(1).Path)
         Paths.Save()
-        Group.Remove(0)
+        Group.Remove(1)
         Entries = New NormalCSV(PathsFile).ReadAll()
-        Assert.Equal(Second & "=BSE EOD=False", Entries(0))
-        Assert.Equal(2, Entries.Length)
-        ' The other path keeps its index, as its node's tag names it.
-        Assert.Equal(Second, Group.Portfolio(1).Path)
-        Assert.Equal(2, Group.Count)
+        Assert.Equal({First & "=Yahoo EOD=True", Third & "=Yahoo EOD=False", ""}, Entries)
+        ' The later path keeps its index, as its node's tag names it.
+        Assert.Equal(Third, Group.Portfolio(2).Path)
+        Assert.Equal(3, Group.Count)
     End Sub
 End Class

@@ -44,7 +44,7 @@ Public Class NormalCSV
         If (Data Is vbNullString) Then
             Index = -1
         Else
-            Index = Data.IndexOf(Name)
+            Index = EntryIndex(Name)
         End If
         If (Index < 0) Then
             Data = Data & Name & "=" & value & ","
@@ -52,7 +52,7 @@ Public Class NormalCSV
         Else
             ' The old value is cut up to its comma and the new one is inserted in its place, so
             ' the comma stays.
-            DataIndex = Data.IndexOf(Name) + Data.Substring(Data.IndexOf(Name)).IndexOf("=") + 1
+            DataIndex = Index + Data.Substring(Index).IndexOf("=") + 1
             Data = Data.Remove(DataIndex, Data.Substring(DataIndex).IndexOf(","))
             Data = Data.Insert(DataIndex, value)
             Return 1
@@ -64,7 +64,7 @@ Public Class NormalCSV
             Throw New Exception("No CSV file loaded")
         End If
         'Line should be already formatted
-        Data = Data & value & vbLf & vbCr
+        Data = Data & value & vbCrLf
         Return 1
     End Function
     Public Function Read(ByVal name As String) As String
@@ -72,12 +72,12 @@ Public Class NormalCSV
         If state = 0 Then
             Throw New Exception("CSV file not loaded")
         End If
-        If (Data.IndexOf(name & "=") < 0) Then
+        If (EntryIndex(name) < 0) Then
             Throw New Exception("Name not found")
         Else
             ' The value runs from the first "=" after the name up to the next comma. For
             ' "src=Yahoo,adj=1," reading "adj" starts at index 14 and returns "1".
-            DataIndex = Data.IndexOf(name & "=") + Data.Substring(Data.IndexOf(name & "=")).IndexOf("=") + 1
+            DataIndex = EntryIndex(name) + Data.Substring(EntryIndex(name)).IndexOf("=") + 1
             Return Data.Substring(DataIndex, Data.Substring(DataIndex).IndexOf(","))
         End If
     End Function
@@ -97,11 +97,11 @@ Public Class NormalCSV
         If state = 0 Then
             Throw New Exception("File not loaded")
         End If
-        If (Data.IndexOf(name & "=") < 0) Then
+        If (EntryIndex(name) < 0) Then
             ' Returns an empty string instead of throwing when the name is absent.
             Return ""
         Else
-            DataIndex = Data.IndexOf(name & "=") + Data.Substring(Data.IndexOf(name & "=")).IndexOf("=") + 1
+            DataIndex = EntryIndex(name) + Data.Substring(EntryIndex(name)).IndexOf("=") + 1
             Return Data.Substring(DataIndex, Data.Substring(DataIndex).IndexOf(","))
         End If
     End Function
@@ -111,16 +111,23 @@ Public Class NormalCSV
         If state = 0 Then
             Throw New Exception("CSV file not loaded")
         End If
-        If (Data.IndexOf(name) < 0) Then
+        If (EntryIndex(name) < 0) Then
             Throw New Exception("Name not found")
         Else
             ' Removes everything from the name through its trailing comma.
-            DataIndex = Data.IndexOf(name)
+            DataIndex = EntryIndex(name)
             Deletecount = Data.Substring(DataIndex).IndexOf(",")
             Data = Data.Remove(DataIndex, Deletecount + 1)
             Return 1
         End If
 
+    End Function
+    ''' <summary>
+    ''' Where the entry of name starts, or -1: the name matches only a whole entry name, at the
+    ''' start or after a comma and followed by "=", not the end or start of another name or value.
+    ''' </summary>
+    Private Function EntryIndex(ByVal name As String) As Integer
+        Return ("," & Data).IndexOf("," & name & "=")
     End Function
     Public Function DeleteALL() As Integer
         If state = 0 Then
