@@ -637,7 +637,10 @@ Friend Class MainForm
     Private Sub Treeview1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseClick
         Dim objcurrentnode As TreeNode
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            objcurrentnode = TreeView1.SelectedNode
+            ' The clicked node, else the selected one, is selected, so the menu applies to it.
+            objcurrentnode = If(TreeView1.GetNodeAt(e.Location), TreeView1.SelectedNode)
+            If objcurrentnode Is Nothing Then Exit Sub
+            TreeView1.SelectedNode = objcurrentnode
             ' Context menu items 3, 4 and 5 are Update All, Update Path and Update Single, in the
             ' designer's order. Each node kind disables the two that do not apply to it.
             If TreeView1.SelectedNode.Tag = "Main" Then
@@ -665,6 +668,7 @@ Friend Class MainForm
         Dim colschild As TreeNodeCollection = objs.Nodes
         For y = 0 To colschild.Count - 1
             Dim colssubchild As TreeNodeCollection = colschild.Item(y).Nodes
+            PortfolioPath = PfG.Portfolio(Convert.ToInt16(Split(colschild.Item(y).Tag, ",")(2))).Path
             For x = 0 To colssubchild.Count - 1
                 If InStr(colssubchild.Item(x).Tag, "Path") = 0 And Not colssubchild.Item(x).Tag = "Main" Then
                     ThisNode = colssubchild.Item(x)
@@ -674,7 +678,7 @@ Friend Class MainForm
                     metafile = PfG.Portfolio(Convert.ToInt16(Split(colschild.Item(y).Tag, ",")(2))).Security(x)
                     metafile.LoadQuotes()
                     ThisSymbol = metafile.Symbol
-                    If XportSingle(colschild.Item(y).Text, ThisSymbol, metafile) Then
+                    If XportSingle(PortfolioPath, ThisSymbol, metafile) Then
                         colssubchild.Item(x).SelectedImageIndex = 2
                         colssubchild.Item(x).ImageIndex = 2
                     Else
@@ -689,8 +693,8 @@ Friend Class MainForm
     End Sub
 
     Private Function XportSingle(ByRef path As String, ByRef Symbol As String, ByRef MFSecurity As MFLib.Metafile) As Boolean
-        ' The node text is used as the output folder. With the long-path option it is the full
-        ' folder, otherwise it is the shortened "\name\" form.
+        ' The output folder is the portfolio's folder, not the node text, which without the
+        ' long-path option is the shortened "\name\" form.
         Dim ThisFile As New NormalCSV(path & Symbol & ".txt")
         Dim x As Integer
         ' Any error returns False and leaves whatever was already written.
@@ -755,7 +759,7 @@ Xexception:
             metafile.LoadQuotes()
             ThisSymbol = metafile.Symbol
             objnode1 = objnode.Parent
-            If XportSingle(objnode1.Text, ThisSymbol, metafile) Then
+            If XportSingle(PfG.Portfolio(PortfolioIndex).Path, ThisSymbol, metafile) Then
                 objnode.SelectedImageIndex = 2
                 objnode.ImageIndex = 2
             Else
