@@ -54,6 +54,8 @@ Public Class SelectSecurity
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        ' As after OK, the next showing starts with an empty grid.
+        dgvSymbolList.Rows.Clear()
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -64,18 +66,22 @@ Public Class SelectSecurity
         ' given.
         Dim symlist_path As String = Replace(My.Forms.DlgOptions.txtSymbolListPath.Text, "SymbolDatabase90.dta", "")
         Dim symlist As New SymbolList(symlist_path)
+        ' Loaded first, as an exchange can be picked while DoEvents runs in the loop below.
+        symbollist = symlist.GetSymbolList
         If cmbExchange.Text = "" Then
             For intCounter = 0 To symlist.SExchangeList.Length - 1
                 cmbExchange.Items.Add(symlist.SExchangeList(intCounter))
                 Application.DoEvents()
-                prbrStatus.Value = (intCounter / (symlist.SExchangeList.Length - 1)) * 100
+                ' With one exchange the divisor would be zero.
+                If symlist.SExchangeList.Length > 1 Then
+                    prbrStatus.Value = (intCounter / (symlist.SExchangeList.Length - 1)) * 100
+                End If
 
             Next
         Else
             ' Clearing the text fires TextChanged, which skips the refill for empty text.
             cmbExchange.Text = ""
         End If
-        symbollist = symlist.GetSymbolList
         prbrStatus.Value = 0
     End Sub
 
@@ -104,7 +110,10 @@ Public Class SelectSecurity
                     intCounter2 += 1
                     Application.DoEvents()
                 End If
-                prbrStatus.Value = (intCounter / (symbollist.Length - 1)) * 100
+                ' With one record the divisor would be zero.
+                If symbollist.Length > 1 Then
+                    prbrStatus.Value = (intCounter / (symbollist.Length - 1)) * 100
+                End If
             Next
             prbrStatus.Value = 0
         End If
