@@ -50,8 +50,9 @@ Public Class UpdateTests
         Saved.LoadQuotes()
         Assert.Equal(4, Saved.CountQuotes)
         Assert.Equal(Days(0), Saved.GetQuote(0).QDate)
-        ' Adjusted for splits: the close is the Adj Close column.
-        Assert.Equal({9.5!, 11, 9, 5, 1000}, {Saved.GetQuote(0).QOpen, Saved.GetQuote(0).QHigh, Saved.GetQuote(0).QLow, Saved.GetQuote(0).QClose, Saved.GetQuote(0).QVolume})
+        ' Adjusted for splits: the close is the Adj Close column, and open, high and low are scaled
+        ' by Adj Close / Close.
+        Assert.Equal({4.75!, 5.5!, 4.5!, 5, 1000}, {Saved.GetQuote(0).QOpen, Saved.GetQuote(0).QHigh, Saved.GetQuote(0).QLow, Saved.GetQuote(0).QClose, Saved.GetQuote(0).QVolume})
         Assert.Equal(8!, Saved.GetQuote(3).QClose)
     End Sub
 
@@ -82,10 +83,11 @@ Public Class UpdateTests
         Assert.Equal(28, New FileInfo(Group.Path & "F2.DAT").Length)
         Assert.Equal(Nothing, New Portfolio(Group.Path).Security(1).LDate)
 
-        ' The service's range answer of a single day is dropped; the delayed quote brings it.
+        ' The service's range answer of a single day is kept; the delayed quote of that day adds
+        ' nothing.
         Dim OneDay As Metafile = NewPortfolio(Service.WriteDays("ONEDAY", 1), False, "ONEDAY").Security(0)
-        Assert.Equal(0, OneDay.Update(DataProviders.Service.Yahoo, False, False))
-        Assert.Equal(1, OneDay.Update(DataProviders.Service.Yahoo, False, True))
+        Assert.Equal(1, OneDay.Update(DataProviders.Service.Yahoo, False, False))
+        Assert.Equal(0, OneDay.Update(DataProviders.Service.Yahoo, False, True))
         Assert.Equal(Days(2), OneDay.LDate)
         Assert.Equal(10!, OneDay.GetQuote(0).QClose)
     End Sub

@@ -112,8 +112,8 @@ Public Class Metafile
         If Service = DataProviders.Service.BSE Then Ticker = mSymbol & ".BO"
         If Not Loaded Then LoadQuotes()
         UpdateCount = 0
-        ' GetQuoteRange leaves out the quote of the start date itself.
-        Range = Source.GetQuoteRange(Ticker, If(LastDate = Nothing, FirstDate.AddDays(-1), LastDate), Today, AdjustSplits)
+        ' The range starts the day after the last quote held, or at a new security's start date.
+        Range = Source.GetQuoteRange(Ticker, If(LastDate = Nothing, FirstDate, LastDate.AddDays(1)), Today, AdjustSplits)
         If Not Range Is Nothing Then
             ' The service answers newest first.
             For i = Range.Length - 1 To 0 Step -1

@@ -24,6 +24,7 @@ Friend Class YahooEODQuote
 
             sr = New StreamReader(wrs.GetResponseStream())
             s = sr.ReadToEnd()
+            wrs.Close()
 
             ' Quotes and line breaks are removed before splitting, so the fields come back in the
             ' order of the f= letters, with the date in field 0.
@@ -77,9 +78,9 @@ Friend Class YahooEODQuote
                 i = 1
                 s2 = Split(Replace(s, vbCr, ""), vbLf)
 
-                ' Only responses with at least two data rows are used. The header and the trailing
+                ' Only responses with at least one data row are used. The header and the trailing
                 ' empty line account for the other two entries.
-                If s2.Length - 3 > 0 Then
+                If s2.Length - 3 >= 0 Then
 
                     ' This holds one slot per data row. Five lines give three rows, q(0) to q(2).
                     ReDim q(s2.Length - 3)
@@ -93,20 +94,21 @@ Friend Class YahooEODQuote
 
                         s4 = Split(s2(j), ",")
 
-                        ' Check to make sure this quote isn't already in the list
-                        ' First quote in the next batch can be the same as the last quote of the previous batch
+                        ' Keep the quotes from the start date on; the first quote in the next batch,
+                        ' the same as the last quote of the previous batch, is left out when merging
 
-                        If CDate(Replace(FixDateMod(s4(0)), "/0", "/")) <> StartDate Then   ' Different quotes, good
+                        If CDate(Replace(FixDateMod(s4(0)), "/0", "/")) >= StartDate Then   ' In the range, good
 
-                            ' Column 6 is used in place of column 4 when adjusting for splits.
+                            ' Column 6 is used in place of column 4 when adjusting for splits, and
+                            ' open, high and low are scaled by the same factor.
                             If AdjustSplits = True Then ' Adjust OHLC quotes for splits
-                                q(i - 1) = New Quote(FixDateMod(s4(0)), s4(1), s4(2), s4(3), s4(6), 0.0, s4(5))
+                                q(i - 1) = New Quote(FixDateMod(s4(0)), s4(1) * s4(6) / s4(4), s4(2) * s4(6) / s4(4), s4(3) * s4(6) / s4(4), s4(6), 0.0, s4(5))
                             Else
                                 q(i - 1) = New Quote(FixDateMod(s4(0)), s4(1), s4(2), s4(3), s4(4), 0.0, s4(5))
                             End If
 
                             i = i + 1
-                        Else    ' Skip first of the grouped quotes
+                        Else    ' Skip a quote before the start date
                             If q.Length > 0 Then
                                 ' A skipped row drops one slot, so the filled quotes still run to
                                 ' the end of q.
