@@ -272,7 +272,7 @@ Friend Class MainForm
 	
 	Private Sub btnUpdateSingle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnUpdateSingle.Click, UpdateSingleStripmnu.Click, UpdateSingleToolStripMenuItem.Click
 		Dim node As TreeNode
-		If InStr(TreeView1.SelectedNode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main" Then
+		If Not TreeView1.SelectedNode Is Nothing AndAlso (InStr(TreeView1.SelectedNode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main") Then
 			node = TreeView1.SelectedNode
 			UpdateSingle(node)
 			updateQuoteList(node)
@@ -511,6 +511,7 @@ Friend Class MainForm
     Private Sub RemovePath()
         Dim Index As Integer
 
+        If TreeView1.SelectedNode Is Nothing Then Exit Sub
         If MsgBox("Are you sure you want to remove this path from Meta-All?", MsgBoxStyle.YesNo, "Meta-All") = MsgBoxResult.Yes Then
             If InStr(TreeView1.SelectedNode.Tag, "Path") > 0 Then
                 ' The tag index selects the portfolio. Its Path is the key used to remove the
@@ -620,7 +621,7 @@ Friend Class MainForm
         objnode = TreeView1.SelectedNode
         ' Security nodes have no tag, so InStr returns 0 and the comparison with "Main" is false
         ' for them. This test selects only securities.
-        If InStr(objnode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main" Then
+        If Not objnode Is Nothing AndAlso (InStr(objnode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main") Then
             response = MsgBox("Are you sure you want to Delete this Security?", MsgBoxStyle.YesNo, "Meta-All")
             If response = MsgBoxResult.Yes Then
                 PortfolioIndex = Convert.ToInt16(Split(objnode.Parent.Tag, ",")(2))
@@ -752,7 +753,7 @@ Xexception:
         Dim objnode, objnode1 As TreeNode
         Dim PortfolioIndex As Integer
 
-        If InStr(TreeView1.SelectedNode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main" Then
+        If Not TreeView1.SelectedNode Is Nothing AndAlso (InStr(TreeView1.SelectedNode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main") Then
             objnode = TreeView1.SelectedNode
             PortfolioIndex = Convert.ToInt16(Split(objnode.Parent.Tag, ",")(2))
             metafile = PfG.Portfolio(PortfolioIndex).Security(objnode.Text)
