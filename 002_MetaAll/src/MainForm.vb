@@ -750,7 +750,7 @@ Xexception:
     Private Sub mnuEXportSingle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEXportSingle.Click, mnuXportSingle.Click
         Dim ThisSymbol As String
         Dim metafile As MFLib.Metafile
-        Dim objnode, objnode1 As TreeNode
+        Dim objnode As TreeNode
         Dim PortfolioIndex As Integer
 
         If Not TreeView1.SelectedNode Is Nothing AndAlso (InStr(TreeView1.SelectedNode.Tag, "Path") = 0 And Not TreeView1.SelectedNode.Tag = "Main") Then
@@ -759,7 +759,6 @@ Xexception:
             metafile = PfG.Portfolio(PortfolioIndex).Security(objnode.Text)
             metafile.LoadQuotes()
             ThisSymbol = metafile.Symbol
-            objnode1 = objnode.Parent
             If XportSingle(PfG.Portfolio(PortfolioIndex).Path, ThisSymbol, metafile) Then
                 objnode.SelectedImageIndex = 2
                 objnode.ImageIndex = 2
