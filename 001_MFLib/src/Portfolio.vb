@@ -11,7 +11,7 @@ Public Class Portfolio
     Private mPath As String
     Private Adjusted As Boolean
     Private Securities As New List(Of Metafile)
-    Private Workers() As SUTC
+    Private Workers() As SecurityUpdateThread
     Private StopRequested As Boolean
 
     ''' <summary>
@@ -156,8 +156,8 @@ Public Class Portfolio
     End Sub
 
     ''' <summary>
-    ''' Returns at once. Every security is updated from Service through its own SUTC, at most
-    ''' ThreadCount of them at a time, until StopUpdate.
+    ''' Returns at once. Every security is updated from Service through its own
+    ''' SecurityUpdateThread, at most ThreadCount of them at a time, until StopUpdate.
     ''' </summary>
     Public Sub Update(ByVal Service As DataProviders.Service)
         Dim i As Integer
@@ -165,7 +165,7 @@ Public Class Portfolio
         StopRequested = False
         ReDim Workers(Securities.Count - 1)
         For i = 0 To Securities.Count - 1
-            Workers(i) = New SUTC(Securities(i), Service, Adjusted, Use20Min)
+            Workers(i) = New SecurityUpdateThread(Securities(i), Service, Adjusted, Use20Min)
         Next
         Dim Starter As New Thread(AddressOf StartWorkers)
         Starter.Start()
@@ -193,7 +193,7 @@ Public Class Portfolio
     End Sub
 
     Private Function CountFinished() As Integer
-        For Each Worker As SUTC In Workers
+        For Each Worker As SecurityUpdateThread In Workers
             If Worker.UpdateState = 0 Then CountFinished += 1
         Next
     End Function
@@ -211,7 +211,7 @@ Public Class Portfolio
     Public ReadOnly Property QuotesUpdated() As Integer
         Get
             If Workers Is Nothing Then Return 0
-            For Each Worker As SUTC In Workers
+            For Each Worker As SecurityUpdateThread In Workers
                 If Worker.UpdateCount > 0 Then QuotesUpdated += Worker.UpdateCount
             Next
         End Get

@@ -1,6 +1,6 @@
 Imports System.Threading
 
-Friend Class SUTC
+Friend Class SecurityUpdateThread
 
     Private State As Integer = -1 '-1/0/1   Thread state -> not started/finished/running
     Public Thread As Thread
@@ -27,7 +27,7 @@ Friend Class SUTC
         ' An up-to-date security skips Update and Save and just reports zero updates, unless
         ' 20-minute mode is set.
         If Sec.IsUpToDate AndAlso Not Use20min Then
-            Me.Thread = New Threading.Thread(AddressOf AllreadyUpToDate)
+            Me.Thread = New Threading.Thread(AddressOf AlreadyUpToDate)
         Else
             Me.Thread = New Threading.Thread(AddressOf work)
         End If
@@ -43,7 +43,7 @@ Friend Class SUTC
         Interlocked.Exchange(State, 0)
     End Sub
 
-    Private Sub AllreadyUpToDate()
+    Private Sub AlreadyUpToDate()
         Interlocked.Exchange(State, 1)
         Interlocked.Exchange(UpdateCount, 0)
         Interlocked.Exchange(State, 0)
