@@ -15,7 +15,6 @@ Friend Class YahooEODQuote
         Dim s As String
         Dim s2() As String
         Dim s3(2) As String
-        Dim q As Quote
 
         Try
             wrq = WebRequest.Create("http://finance.yahoo.com/d/quotes.csv?s=" & SymbolName & "&f=d1ohgl1v")
@@ -33,9 +32,7 @@ Friend Class YahooEODQuote
             s3 = Split(s2(0), "/", ,)
 
             ' The m/d/yyyy date is rebuilt day first, so "10/13/2000" is passed as "13/10/2000".
-            q = New Quote(s3(1) & "/" & s3(0) & "/" & s3(2), s2(1), s2(2), s2(3), s2(4), 0.0, s2(5))
-
-            TodayQuote = q
+            TodayQuote = New Quote(s3(1) & "/" & s3(0) & "/" & s3(2), s2(1), s2(2), s2(3), s2(4), 0.0, s2(5))
 
         Catch ex As Exception
             ' Any failure is rethrown with the original kept as the inner exception.
@@ -51,7 +48,7 @@ Friend Class YahooEODQuote
         Dim q() As Quote
         Dim s As String, s2() As String, s4() As String
         Dim i As Integer, j As Integer
-        Dim k As Single
+        Dim k As Integer
         Dim m As Integer
         Dim breakout As Boolean = False
 
@@ -97,7 +94,7 @@ Friend Class YahooEODQuote
                         ' Keep the quotes from the start date on; the first quote in the next batch,
                         ' the same as the last quote of the previous batch, is left out when merging
 
-                        If CDate(Replace(FixDateMod(s4(0)), "/0", "/")) >= StartDate Then   ' In the range, good
+                        If FixDateMod(s4(0)) >= StartDate Then   ' In the range, good
 
                             ' Column 6 is used in place of column 4 when adjusting for splits, and
                             ' open, high and low are scaled by the same factor.
@@ -147,12 +144,9 @@ Friend Class YahooEODQuote
 
                         Else    ' Add this set of (older) quotes to the array
 
-                            Dim temp() As Quote
-
-                            ReDim temp(OutQ.Length - 1)
-                            ' temp now refers to the previous array, so it keeps the old quotes
+                            ' temp refers to the previous array, so it keeps the old quotes
                             ' after OutQ is redimensioned below.
-                            temp = OutQ
+                            Dim temp() As Quote = OutQ
 
                             ' This leaves one fewer slot than the two arrays hold, because q(0)
                             ' repeats the last quote already held. With 10 held and 5 new, the
@@ -206,7 +200,6 @@ Friend Class YahooEODQuote
         Dim s As String
         Dim s2() As String
         Dim s4() As String
-        Dim q As Quote
 
         ' Get a quote of the chosen stock
         Try
@@ -229,9 +222,7 @@ Friend Class YahooEODQuote
                 If s4(5) = "N/A" Then s4(5) = s4(1)
                 If s4(6) = "N/A" Then s4(6) = s4(1)
                 If s4(7) = "N/A" Then s4(7) = s4(1)
-                q = New Quote(FixDateMod(s4(2)), s4(5), s4(6), s4(7), s4(1), 0.0, s4(8))
-
-                DelayedQuote = q
+                DelayedQuote = New Quote(FixDateMod(s4(2)), s4(5), s4(6), s4(7), s4(1), 0.0, s4(8))
 
             Else
 
