@@ -24,7 +24,7 @@ Friend Class MainForm
 	''' </summary>
 	Private UpdateProcessStop As Boolean
 	
-	Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         splash.Show()
         Dim WaitSince As Date = Now
         LoadButtonImages()
@@ -205,11 +205,9 @@ Friend Class MainForm
 	End Sub
 	
 	Private Function ReadOptions() As Boolean
-		Dim strOptions() As String
 		Try
 			If System.IO.File.Exists(Application.StartupPath & "\options.txt") Then
 				Dim objnoptions As New NormalCSV(Application.StartupPath & "\options.txt")
-				Dim idirectory As String
 				
 				If objnoptions.Read("chkLongPath") = "True" Then
 					DlgOptions.ChkLongPath.Checked = True
@@ -245,7 +243,6 @@ Friend Class MainForm
 	End Function
 	
 	Private Function WriteOptions() As Boolean
-		Dim Readstring As String
 		Dim objNOptions As New NormalCSV(Application.StartupPath & "\options.txt")
 		
 		Try
@@ -406,7 +403,6 @@ Friend Class MainForm
 		'Updates Single Security
 		
 		Dim Adjusted As Boolean
-		Dim sPortfolio As String = objNode.Parent.Text
         Dim PortfolioIndex As Integer
         Dim Count As Integer
         Try
@@ -482,7 +478,7 @@ Friend Class MainForm
                     objnSubNode.SelectedImageIndex = 3
                     objnPaths.Nodes.Add(objnSubNode)
                     objnPaths.Expand()
-                    ThisPortfolio = New MFLib.Portfolio(physpath, , CBool(DataSourceSelect.chkAdjusted.Checked))
+                    ThisPortfolio = New MFLib.Portfolio(physpath, , DataSourceSelect.chkAdjusted.Checked)
                     PfG.add(ThisPortfolio)
                     x = 0
                     ReDim Preserve objnsubsubnode(PfG.Portfolio(PfG.Count - 1).SecurityCount - 1)
@@ -542,7 +538,7 @@ Friend Class MainForm
         Dim objSymbol As New AddSecurity
         Dim portfolioIndex As Integer
         Dim objnode, objsubnode As TreeNode
-        Dim direction() As MFLib.SymbolFileRecord
+        Dim NewSecurities() As MFLib.SymbolFileRecord
         Dim x As Long
 
         objnode = TreeView1.SelectedNode
@@ -565,29 +561,29 @@ Friend Class MainForm
                 ' SelectSecurity.securitylist instead of the typed fields.
                 If objSymbol.txtSym.Text = "[MULTIPLE]" Then
 
-                    ReDim direction(SelectSecurity.securitylist.Length - 1)
-                    Array.Copy(SelectSecurity.securitylist, direction, SelectSecurity.securitylist.Length)
+                    ReDim NewSecurities(SelectSecurity.securitylist.Length - 1)
+                    Array.Copy(SelectSecurity.securitylist, NewSecurities, SelectSecurity.securitylist.Length)
                 Else
-                    ReDim direction(0)
-                    direction(0) = New MFLib.SymbolFileRecord
-                    direction(0).symbol = objSymbol.txtSym.Text
-                    direction(0).issueName = objSymbol.txtDescrip.Text
+                    ReDim NewSecurities(0)
+                    NewSecurities(0) = New MFLib.SymbolFileRecord
+                    NewSecurities(0).symbol = objSymbol.txtSym.Text
+                    NewSecurities(0).issueName = objSymbol.txtDescrip.Text
                 End If
-                For x = 0 To direction.Length - 1
+                For x = 0 To NewSecurities.Length - 1
                     Try
                         ' The issue name is cut to at most 16 characters; shorter names pass
                         ' through unchanged.
-                        PfG.Portfolio(portfolioIndex).NewSecurity(direction(x).symbol, Microsoft.VisualBasic.Left(direction(x).issueName, 16), objSymbol.calStartDate.SelectionStart.Date)
+                        PfG.Portfolio(portfolioIndex).NewSecurity(NewSecurities(x).symbol, Microsoft.VisualBasic.Left(NewSecurities(x).issueName, 16), objSymbol.calStartDate.SelectionStart.Date)
                         If InStr(objnode.Tag, "Path") > 0 Then
                             objsubnode = New TreeNode
-                            objsubnode.Text = direction(x).symbol
+                            objsubnode.Text = NewSecurities(x).symbol
                             objsubnode.ImageIndex = 0
                             objsubnode.SelectedImageIndex = 0
                             objsubnode.ForeColor = System.Drawing.Color.Red
                             objnode.Nodes.Add(objsubnode)
                         Else
                             objsubnode = New TreeNode
-                            objsubnode.Text = direction(x).symbol
+                            objsubnode.Text = NewSecurities(x).symbol
                             objsubnode.ImageIndex = 0
                             objsubnode.SelectedImageIndex = 0
                             objsubnode.ForeColor = System.Drawing.Color.Red
@@ -614,7 +610,6 @@ Friend Class MainForm
         'Remove Security from Portfolio
         Dim response As Integer
         Dim security As String
-        Dim portfolio As String
         Dim PortfolioIndex As Integer
         Dim objnode As TreeNode
 
@@ -625,7 +620,6 @@ Friend Class MainForm
             response = MsgBox("Are you sure you want to Delete this Security?", MsgBoxStyle.YesNo, "Meta-All")
             If response = MsgBoxResult.Yes Then
                 PortfolioIndex = Convert.ToInt16(Split(objnode.Parent.Tag, ",")(2))
-                portfolio = objnode.Parent.Text
                 security = objnode.Text
                 PfG.Portfolio(PortfolioIndex).Delete(security)
                 TreeView1.SelectedNode.Remove()
@@ -799,7 +793,7 @@ Xexception:
                     objnSubNode.SelectedImageIndex = 3
                     objnPaths.Nodes.Add(objnSubNode)
                     objnPaths.Expand()
-                    ThisPortfolio = New MFLib.Portfolio(physpath, False, CBool(DataSourceSelect.chkAdjusted.Checked))
+                    ThisPortfolio = New MFLib.Portfolio(physpath, False, DataSourceSelect.chkAdjusted.Checked)
                     PfG.add(ThisPortfolio)
                     WritePaths(physpath, DataSourceSelect.cmbDataSource.Text, DataSourceSelect.chkAdjusted.Checked)
                 End If
