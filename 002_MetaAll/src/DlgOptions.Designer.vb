@@ -30,7 +30,7 @@ Partial Class DlgOptions
         Me.ChkLongPath = New System.Windows.Forms.CheckBox
         Me.TabPage1 = New System.Windows.Forms.TabPage
         Me.Label1 = New System.Windows.Forms.Label
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnBrowse = New System.Windows.Forms.Button
         Me.txtSymbolListPath = New System.Windows.Forms.TextBox
         Me.chkYahooDelayed = New System.Windows.Forms.CheckBox
         Me.TableLayoutPanel1.SuspendLayout()
@@ -133,7 +133,7 @@ Partial Class DlgOptions
         'TabPage1
         '
         Me.TabPage1.Controls.Add(Me.Label1)
-        Me.TabPage1.Controls.Add(Me.Button1)
+        Me.TabPage1.Controls.Add(Me.btnBrowse)
         Me.TabPage1.Controls.Add(Me.txtSymbolListPath)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
@@ -152,14 +152,14 @@ Partial Class DlgOptions
         Me.Label1.TabIndex = 2
         Me.Label1.Text = "Symbol List Path"
         '
-        'Button1
+        'btnBrowse
         '
-        Me.Button1.Location = New System.Drawing.Point(337, 28)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(64, 19)
-        Me.Button1.TabIndex = 1
-        Me.Button1.Text = "Browse"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnBrowse.Location = New System.Drawing.Point(337, 28)
+        Me.btnBrowse.Name = "btnBrowse"
+        Me.btnBrowse.Size = New System.Drawing.Size(64, 19)
+        Me.btnBrowse.TabIndex = 1
+        Me.btnBrowse.Text = "Browse"
+        Me.btnBrowse.UseVisualStyleBackColor = True
         '
         'txtSymbolListPath
         '
@@ -220,7 +220,7 @@ Partial Class DlgOptions
     Friend WithEvents ChkLongPath As System.Windows.Forms.CheckBox
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
     Friend WithEvents txtSymbolListPath As System.Windows.Forms.TextBox
     Friend WithEvents chkYahooDelayed As System.Windows.Forms.CheckBox
 

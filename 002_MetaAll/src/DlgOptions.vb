@@ -12,9 +12,8 @@ Public Class DlgOptions
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         Dim dlgOpenFile As New OpenFileDialog
-        Dim sResult As String
 
         dlgOpenFile.FileName = "SymbolDatabase90.dta"
         dlgOpenFile.DefaultExt = ".dta"
@@ -25,10 +24,9 @@ Public Class DlgOptions
 
 
         If dlgOpenFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            sResult = dlgOpenFile.FileName
             ' The path box is disabled, so this Browse button is the only way to set it;
             ' cancelling the file dialog keeps the old path.
-            txtSymbolListPath.Text = sResult
+            txtSymbolListPath.Text = dlgOpenFile.FileName
         End If
     End Sub
 End Class
