@@ -30,7 +30,7 @@ Partial Class SelectSecurity
         Me.colExchange = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.txtSearch = New System.Windows.Forms.TextBox
-        Me.RadioButton1 = New System.Windows.Forms.RadioButton
+        Me.rdbSymbol = New System.Windows.Forms.RadioButton
         Me.rdbName = New System.Windows.Forms.RadioButton
         Me.Label1 = New System.Windows.Forms.Label
         Me.prbrStatus = New System.Windows.Forms.ProgressBar
@@ -119,7 +119,7 @@ Partial Class SelectSecurity
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.txtSearch)
-        Me.GroupBox1.Controls.Add(Me.RadioButton1)
+        Me.GroupBox1.Controls.Add(Me.rdbSymbol)
         Me.GroupBox1.Controls.Add(Me.rdbName)
         Me.GroupBox1.Location = New System.Drawing.Point(16, 44)
         Me.GroupBox1.Name = "GroupBox1"
@@ -135,15 +135,15 @@ Partial Class SelectSecurity
         Me.txtSearch.Size = New System.Drawing.Size(365, 20)
         Me.txtSearch.TabIndex = 2
         '
-        'RadioButton1
+        'rdbSymbol
         '
-        Me.RadioButton1.AutoSize = True
-        Me.RadioButton1.Location = New System.Drawing.Point(12, 48)
-        Me.RadioButton1.Name = "RadioButton1"
-        Me.RadioButton1.Size = New System.Drawing.Size(59, 17)
-        Me.RadioButton1.TabIndex = 1
-        Me.RadioButton1.Text = "Symbol"
-        Me.RadioButton1.UseVisualStyleBackColor = True
+        Me.rdbSymbol.AutoSize = True
+        Me.rdbSymbol.Location = New System.Drawing.Point(12, 48)
+        Me.rdbSymbol.Name = "rdbSymbol"
+        Me.rdbSymbol.Size = New System.Drawing.Size(59, 17)
+        Me.rdbSymbol.TabIndex = 1
+        Me.rdbSymbol.Text = "Symbol"
+        Me.rdbSymbol.UseVisualStyleBackColor = True
         '
         'rdbName
         '
@@ -213,7 +213,7 @@ Partial Class SelectSecurity
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents txtSearch As System.Windows.Forms.TextBox
-    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbSymbol As System.Windows.Forms.RadioButton
     Friend WithEvents rdbName As System.Windows.Forms.RadioButton
     Friend WithEvents prbrStatus As System.Windows.Forms.ProgressBar
 
