@@ -9,12 +9,12 @@ Public Class NormalCSV
 
     Public Sub New(ByVal File As String)
         Dim F As System.IO.FileStream
-        Dim Sw As System.IO.StreamReader
+        Dim Sr As System.IO.StreamReader
         Try
             FileN = File
             F = New System.IO.FileStream(FileN, IO.FileMode.OpenOrCreate)
-            Sw = New System.IO.StreamReader(F)
-            Data = Sw.ReadToEnd
+            Sr = New System.IO.StreamReader(F)
+            Data = Sr.ReadToEnd
             ' Line breaks are stripped, so entries spread over several lines are joined into one
             ' string.
             Data = Replace(Data, vbLf, "")
@@ -24,7 +24,7 @@ Public Class NormalCSV
             MsgBox("CSV file not loaded: " + ex.Message)
         Finally
             If Not (F Is Nothing) Then
-                Sw.Close()
+                Sr.Close()
                 F.Close()
             End If
         End Try
