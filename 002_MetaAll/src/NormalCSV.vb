@@ -69,15 +69,17 @@ Public Class NormalCSV
     End Function
     Public Function Read(ByVal name As String) As String
         Dim DataIndex As Integer
+        Dim Index As Integer
         If state = 0 Then
             Throw New Exception("CSV file not loaded")
         End If
-        If (EntryIndex(name) < 0) Then
+        Index = EntryIndex(name)
+        If (Index < 0) Then
             Throw New Exception("Name not found")
         Else
             ' The value runs from the first "=" after the name up to the next comma. For
             ' "src=Yahoo,adj=1," reading "adj" starts at index 14 and returns "1".
-            DataIndex = EntryIndex(name) + Data.Substring(EntryIndex(name)).IndexOf("=") + 1
+            DataIndex = Index + Data.Substring(Index).IndexOf("=") + 1
             Return Data.Substring(DataIndex, Data.Substring(DataIndex).IndexOf(","))
         End If
     End Function
@@ -94,14 +96,16 @@ Public Class NormalCSV
     End Function
     Public Function ReadIgnore(ByVal name As String) As String
         Dim DataIndex As Integer
+        Dim Index As Integer
         If state = 0 Then
             Throw New Exception("File not loaded")
         End If
-        If (EntryIndex(name) < 0) Then
+        Index = EntryIndex(name)
+        If (Index < 0) Then
             ' Returns an empty string instead of throwing when the name is absent.
             Return ""
         Else
-            DataIndex = EntryIndex(name) + Data.Substring(EntryIndex(name)).IndexOf("=") + 1
+            DataIndex = Index + Data.Substring(Index).IndexOf("=") + 1
             Return Data.Substring(DataIndex, Data.Substring(DataIndex).IndexOf(","))
         End If
     End Function
@@ -111,11 +115,11 @@ Public Class NormalCSV
         If state = 0 Then
             Throw New Exception("CSV file not loaded")
         End If
-        If (EntryIndex(name) < 0) Then
+        DataIndex = EntryIndex(name)
+        If (DataIndex < 0) Then
             Throw New Exception("Name not found")
         Else
             ' Removes everything from the name through its trailing comma.
-            DataIndex = EntryIndex(name)
             Deletecount = Data.Substring(DataIndex).IndexOf(",")
             Data = Data.Remove(DataIndex, Deletecount + 1)
             Return 1
