@@ -657,20 +657,22 @@ Friend Class MainForm
         Dim metafile As MFLib.Metafile
         Dim ThisNode As TreeNode
         Dim ThisSymbol, PortfolioPath As String
+        Dim PortfolioIndex As Integer
 
         TreeView1.Focus()
         Dim objs As TreeNode = TreeView1.Nodes.Item(0)
         Dim colschild As TreeNodeCollection = objs.Nodes
         For y = 0 To colschild.Count - 1
             Dim colssubchild As TreeNodeCollection = colschild.Item(y).Nodes
-            PortfolioPath = PfG.Portfolio(Convert.ToInt16(Split(colschild.Item(y).Tag, ",")(2))).Path
+            PortfolioIndex = Convert.ToInt16(Split(colschild.Item(y).Tag, ",")(2))
+            PortfolioPath = PfG.Portfolio(PortfolioIndex).Path
             For x = 0 To colssubchild.Count - 1
                 If InStr(colssubchild.Item(x).Tag, "Path") = 0 And Not colssubchild.Item(x).Tag = "Main" Then
                     ThisNode = colssubchild.Item(x)
                     ' Security(x) is looked up by position. This relies on the child nodes being
                     ' in the same order as the portfolio's securities; the portfolio index comes
                     ' from the path node's tag.
-                    metafile = PfG.Portfolio(Convert.ToInt16(Split(colschild.Item(y).Tag, ",")(2))).Security(x)
+                    metafile = PfG.Portfolio(PortfolioIndex).Security(x)
                     metafile.LoadQuotes()
                     ThisSymbol = metafile.Symbol
                     If XportSingle(PortfolioPath, ThisSymbol, metafile) Then
